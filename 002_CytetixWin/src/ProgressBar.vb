@@ -560,15 +560,15 @@ Partial Public Class ProgressBar
                 br = New LinearGradientBrush(rf, clRectColor, clRectColor2, LinearGradientMode.BackwardDiagonal)
             ' GradientAngle is in degrees clockwise from the x-axis. IsAngleScaleable decides
             ' whether the brush transform affects that angle.
-            Case GradientEnum.AngleGradient
+            Case GradientEnum.CustomAngle
                 br = New LinearGradientBrush(rf, clRectColor, clRectColor2, csAngle, cbAScale)
             ' This fills the whole bar with one solid color taken from cGrd for the current
             ' fraction, so the color changes as progress changes.
-            Case GradientEnum.CustomGradient1
+            Case GradientEnum.Continuous
                 cGrd.StartColor = clRectColor
                 cGrd.EndColor = clRectColor2
                 br = New SolidBrush(cGrd.ColorAt(bValue))
-            Case GradientEnum.PrismGradient
+            Case GradientEnum.Rainbow
                 ' Seven equal bands end at eight stops. Each stop is one seventh, about 0.1429,
                 ' further along than the last.
                 dRefPoint = 1D / 7D
