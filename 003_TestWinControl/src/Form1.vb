@@ -37,7 +37,8 @@ Public Class Form1
         ' The bar's range follows its pixel width: a width of 788 gives a Maximum of 783. Widths
         ' of 5 or less keep the existing Maximum.
         If Me.mpbBar.Width > 5 Then Me.mpbBar.Maximum = Me.mpbBar.Width - 5
-        btnClear.PerformClick()
+        ' PerformClick does nothing while the Email tab is hidden, so the handler is called itself.
+        btnClear_Click(btnClear, EventArgs.Empty)
 
         lstTimeServer.Items.Clear()
         lstTimeServer.Items.AddRange(Cytetix.SNTPClient.TimeServers)
