@@ -18,6 +18,22 @@ Public Class LabelTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' True when the label's area on the screen holds a dark pixel of its text, inside its border.
+    ''' </summary>
+    Private Shared Function ShowsText(ByVal lbl As Control) As Boolean
+        Dim r As Rectangle = Rectangle.Intersect(lbl.RectangleToScreen(Rectangle.Inflate(lbl.ClientRectangle, -2, -2)), Screen.PrimaryScreen.Bounds)
+        Using bmp As New Bitmap(r.Width, r.Height), g As Graphics = Graphics.FromImage(bmp)
+            g.CopyFromScreen(r.Location, Point.Empty, r.Size)
+            For y As Integer = 0 To r.Height - 1
+                For x As Integer = 0 To r.Width - 1
+                    If bmp.GetPixel(x, y).GetBrightness() < 0.3 Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
+
     Private Shared Sub Pump(ByVal iMilliseconds As Integer)
         WaitFor(Function() False, iMilliseconds)
     End Sub
@@ -55,8 +71,10 @@ Public Class LabelTests
             f.chkIsScrolling.CheckState = CheckState.Indeterminate
             Assert.Equal(ScrollState.Paused, lbl.ScrollState)
             Dim xPaused As Single = X(lbl)
+            lbl.Refresh()
             Pump(100)
             Assert.Equal(xPaused, X(lbl))
+            Assert.True(ShowsText(lbl))
             f.chkIsScrolling.CheckState = CheckState.Checked
             Assert.Equal(xPaused, X(lbl))
             Assert.True(WaitFor(Function() X(lbl) < xPaused))

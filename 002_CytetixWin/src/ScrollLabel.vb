@@ -553,8 +553,8 @@ Partial Public Class ScrollLabel
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
         ' Paused frames are drawn outside the paint cycle, so redraw them after the base Label
-        ' paints.
-        If ScrollState = ScrollState.Paused Then draw()
+        ' paints: queued, since the double buffer is copied over the screen once OnPaint returns.
+        If ScrollState = ScrollState.Paused Then BeginInvoke(New MethodInvoker(AddressOf draw))
     End Sub 'OnPaint event handler
 
 End Class
