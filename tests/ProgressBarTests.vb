@@ -59,12 +59,13 @@ Public Class ProgressBarTests
             .Hatch = HatchEnum.Cross : .Alpha = 100 : .BarColor1 = Color.Red : .BarColor2 = Color.Yellow
             .ForeColor = Color.Navy : .TextAlign = ContentAlignment.TopLeft : .ShowPercentage = True
             .DisplayText = False : .BorderStyle = BorderStyle.FixedSingle : .IsAngleScaleable = False
+            .BorderStyle2 = Border3DStyle.Etched
         End With
         Dim dst As New Cytetix.Win.ProgressBar()
         Cytetix.Win.ProgressBar.Copy(src, dst)
         With dst
-            Assert.Equal(New Object() {GradientEnum.Rainbow, 30.0F, True, HatchEnum.Cross, CByte(100), Color.White, Color.Red, Color.Yellow, Color.Navy, ContentAlignment.TopLeft, True, False, BorderStyle.FixedSingle, False}, _
-                         New Object() {.Gradient, .GradientAngle, .GradientWholeBar, .Hatch, .Alpha, .BackColor, .BarColor1, .BarColor2, .ForeColor, .TextAlign, .ShowPercentage, .DisplayText, .BorderStyle, .IsAngleScaleable})
+            Assert.Equal(New Object() {GradientEnum.Rainbow, 30.0F, True, HatchEnum.Cross, CByte(100), Color.White, Color.Red, Color.Yellow, Color.Navy, ContentAlignment.TopLeft, True, False, BorderStyle.FixedSingle, False, Border3DStyle.Etched}, _
+                         New Object() {.Gradient, .GradientAngle, .GradientWholeBar, .Hatch, .Alpha, .BackColor, .BarColor1, .BarColor2, .ForeColor, .TextAlign, .ShowPercentage, .DisplayText, .BorderStyle, .IsAngleScaleable, .BorderStyle2})
             Assert.Equal(New Object() {100L, 0L, 0L, 1, ""}, New Object() {.Maximum, .Minimum, .Value, .Step, .Text})
         End With
 

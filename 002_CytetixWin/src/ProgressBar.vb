@@ -404,7 +404,7 @@ Partial Public Class ProgressBar
             .BarColor2 = mpbFrom.BarColor2
             .BorderStyle = mpbFrom.BorderStyle
             .IsAngleScaleable = mpbFrom.IsAngleScaleable
-            .ShowPercentage = mpbFrom.ShowPercentage
+            .BorderStyle2 = mpbFrom.BorderStyle2
         End With
 
     End Sub
