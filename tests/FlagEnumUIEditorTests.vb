@@ -101,10 +101,10 @@ Public Class FlagEnumUIEditorTests
     End Sub
 
     <Fact()> _
-    Public Sub EditValueWithoutContextOrProviderReturnsNothing()
+    Public Sub EditValueWithoutContextOrProviderKeepsTheValue()
         Dim editor As New Cytetix.FlagEnumUIEditor()
-        Assert.Null(editor.EditValue(Nothing, New DropDownUser(), Sides.Left))
-        Assert.Null(editor.EditValue(New GridContext(), Nothing, Sides.Left))
+        Assert.Equal(Sides.Left, editor.EditValue(Nothing, New DropDownUser(), Sides.Left))
+        Assert.Equal(Sides.Left, editor.EditValue(New GridContext(), Nothing, Sides.Left))
     End Sub
 
 End Class

@@ -119,4 +119,27 @@ Public Class LabelTests
         End Using
     End Sub
 
+    <Fact()> _
+    Public Sub ContinuousWithEmptyTextReturnsEachWayRound()
+        ' With no text the measured width is zero, which the tiling steps move by.
+        For Each rtl As RightToLeft In {RightToLeft.No, RightToLeft.Yes}
+            For Each align As ContentAlignment In {ContentAlignment.MiddleCenter, ContentAlignment.MiddleLeft}
+                Dim t As New Thread(Sub()
+                                        Using f As TestWinControl.Form1 = ShowForm()
+                                            f.lblScroll.Text = ""
+                                            f.lblScroll.TextAlign = align
+                                            f.lblScroll.RightToLeft = rtl
+                                            f.lblScroll.Delay = 5
+                                            f.chkContinuous.Checked = True
+                                            f.chkIsScrolling.CheckState = CheckState.Checked
+                                            Pump(100)
+                                        End Using
+                                    End Sub)
+                t.IsBackground = True
+                t.Start()
+                Assert.True(t.Join(10000), rtl.ToString() & " " & align.ToString())
+            Next
+        Next
+    End Sub
+
 End Class

@@ -64,9 +64,8 @@ Public Class FlagEnumUIEditor
             End If ' if service not null.
         End If ' if context valid.
 
-        ' With no context, instance, provider or editor service, Nothing is returned instead of
-        ' the value passed in.
-        Return Nothing
+        ' With no context, instance, provider or editor service, the value passed in is kept.
+        Return value
 
     End Function ' EditValue
 

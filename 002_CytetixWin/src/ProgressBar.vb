@@ -65,7 +65,8 @@ Partial Public Class ProgressBar
 #Region "Behaviour"
     ''' <summary>
     ''' Maximum, Minimum and Step store the new value without checking it against the other bounds
-    ''' or Value, and they do not repaint. Only the Value setter and PerformStep call Invalidate.
+    ''' or Value, and they do not repaint. Of these, only the Value setter and PerformStep call
+    ''' Invalidate.
     ''' </summary>
     <Category("Behavior"), _
     RefreshProperties(RefreshProperties.All), _
@@ -194,7 +195,7 @@ Partial Public Class ProgressBar
 
     <Category("Appearance"), _
     RefreshProperties(RefreshProperties.All), _
-    DefaultValue(GetType(ContentAlignment), "ContentAlignment.MiddleCenter"), _
+    DefaultValue(GetType(ContentAlignment), "MiddleCenter"), _
     Browsable(True), _
     Description("Determines the position of the text within progressbar.")> _
     Public Property TextAlign() As ContentAlignment
@@ -248,6 +249,7 @@ Partial Public Class ProgressBar
         End Get
         Set(ByVal value As Color)
             ccolBar1 = value
+            Invalidate()
         End Set
     End Property
 
@@ -262,6 +264,7 @@ Partial Public Class ProgressBar
         End Get
         Set(ByVal value As Color)
             ccolBar2 = value
+            Invalidate()
         End Set
     End Property
 
@@ -290,6 +293,7 @@ Partial Public Class ProgressBar
         End Get
         Set(ByVal value As GradientEnum)
             csgGrad = value
+            Invalidate()
         End Set
     End Property
 
@@ -333,6 +337,7 @@ Partial Public Class ProgressBar
             ' OnPaint casts this value straight to HatchStyle, so every HatchEnum member except
             ' None must share its number with a HatchStyle member.
             cshHatch = value
+            Invalidate()
         End Set
     End Property
 
@@ -482,9 +487,8 @@ Partial Public Class ProgressBar
 
         'Calculate progress as a value between 0 and 1; 
         'then save in bValue.
-        If (Maximum = 0) OrElse (Maximum - Minimum = 0) Then
-            ' An empty range, or a Maximum of 0, is drawn as no progress and avoids dividing by
-            ' zero.
+        If (Maximum - Minimum = 0) Then
+            ' An empty range is drawn as no progress and avoids dividing by zero.
             bValue = 0.0F
         Else
             ' For example, Minimum 20, Maximum 120 and Value 70 give (70 - 20) / 100 = 0.5.

@@ -226,6 +226,8 @@ Partial Public Class ScrollLabel
         Set(ByVal Value As String)
             l_text = Value
             MyBase.Text = Value
+            ' set_x places the text by its width, so a kept Graphics measures the new text first.
+            If Not l_grp Is Nothing Then l_size = l_grp.MeasureString(Text, Font)
             set_x()
             If Not l_grp Is Nothing Then
                 l_grp.Dispose()
@@ -343,7 +345,7 @@ Partial Public Class ScrollLabel
             '------------------
 
             'Continuous property
-            If l_continuous And d > 0 Then
+            If l_continuous And d > 0 And l_size.Width > 0 Then
 
                 ' Push the start past the right edge in text-width steps so draw can tile copies
                 ' leftward from it. Example: Width 200, text 60, l_x 130 becomes 250.
@@ -387,7 +389,7 @@ Partial Public Class ScrollLabel
 
             'Continuous property
 
-            If l_continuous And d > 0 Then
+            If l_continuous And d > 0 And l_size.Width > 0 Then
 
                 ' Pull the start to zero or below so copies tile rightward. Example: 70 becomes
                 ' -50, giving copies at -50, 10, 70, 130 and 190.
@@ -467,7 +469,7 @@ Partial Public Class ScrollLabel
 
 
                         'Continuous property
-                        If l_continuous Then
+                        If l_continuous And l_size.Width > 0 Then
 
                             z = l_x - l_size.Width
                             While z > 0
@@ -503,7 +505,7 @@ Partial Public Class ScrollLabel
                         End If
 
                     Case 2
-                        If l_continuous Then
+                        If l_continuous And l_size.Width > 0 Then
 
                             z = l_x + l_size.Width
                             While z < Width
