@@ -47,7 +47,7 @@ Public Class Form1
         lstTimeServer.SelectedIndex = 1
     End Sub
 
-    Private Sub picBackground_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackground.Click
+    Private Sub btnBackground_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackground.Click
         Me.dlgColor.Color = Me.mpbBar.BackColor
         If Me.dlgColor.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.btnBackground.BackColor = Me.dlgColor.Color
@@ -55,7 +55,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub picForground_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForground.Click
+    Private Sub btnForground_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForground.Click
         Me.dlgColor.Color = Me.mpbBar.ForeColor
         If Me.dlgColor.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.btnForground.BackColor = Me.dlgColor.Color
@@ -63,7 +63,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub picBarStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBarStart.Click
+    Private Sub btnBarStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBarStart.Click
         Me.dlgColor.Color = Me.mpbBar.BarColor1
         If Me.dlgColor.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.btnBarStart.BackColor = Me.dlgColor.Color
@@ -71,7 +71,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub picBarEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBarEnd.Click
+    Private Sub btnBarEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBarEnd.Click
         Me.dlgColor.Color = Me.mpbBar.BarColor2
         If Me.dlgColor.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.btnBarEnd.BackColor = Me.dlgColor.Color
