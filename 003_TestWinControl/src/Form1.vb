@@ -218,12 +218,11 @@ Public Class Form1
         For Each tmpItem In Me.lstAttachments.Items
             tmpList.Add(tmpItem.ToString)
         Next
-        Dim tmpTo As String = Me.txtTo.Text
         ' With no attachments an empty array is passed, so the send call never receives Nothing.
         If tmpList.Count > 0 Then
-            Cytetix.eMail.QuickSend(Me.txtSmtpServer.Text, Me.txtTo.Text, tmpTo, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, tmpList.ToArray)
+            Cytetix.eMail.QuickSend(Me.txtSmtpServer.Text, Me.txtTo.Text, Me.txtTo.Text, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, tmpList.ToArray)
         Else
-            Cytetix.eMail.QuickSend(Me.txtSmtpServer.Text, Me.txtTo.Text, tmpTo, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, New String() {})
+            Cytetix.eMail.QuickSend(Me.txtSmtpServer.Text, Me.txtTo.Text, Me.txtTo.Text, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, New String() {})
         End If
 
     End Sub
@@ -233,11 +232,10 @@ Public Class Form1
         For Each tmpItem In Me.lstAttachments.Items
             tmpList.Add(tmpItem.ToString)
         Next
-        Dim tmpTo As String = Me.txtTo.Text
         If tmpList.Count > 0 Then
-            Cytetix.eMail.BulkSend(Me.txtSmtpServer.Text, Me.txtTo.Text, tmpTo, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, tmpList.ToArray)
+            Cytetix.eMail.BulkSend(Me.txtSmtpServer.Text, Me.txtTo.Text, Me.txtTo.Text, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, tmpList.ToArray)
         Else
-            Cytetix.eMail.BulkSend(Me.txtSmtpServer.Text, Me.txtTo.Text, tmpTo, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, New String() {})
+            Cytetix.eMail.BulkSend(Me.txtSmtpServer.Text, Me.txtTo.Text, Me.txtTo.Text, Me.txtSubject.Text, Me.txtMessage.Text, Me.txtCC.Text, Me.txtBcc.Text, New String() {})
         End If
     End Sub
 
