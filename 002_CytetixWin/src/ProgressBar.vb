@@ -579,7 +579,7 @@ Partial Public Class ProgressBar
 
 
                 ' Alpha 0 is treated as opaque here.
-                bvAlpha = CByte(IIf(Alpha = 0, 255, Alpha).ToString())
+                bvAlpha = CByte(IIf(Alpha = 0, 255, Alpha))
                 ' The two SkyBlue end colors are placeholders. InterpolationColors replaces them
                 ' below.
                 Dim lgBrush As New LinearGradientBrush(rf, Color.FromArgb(bvAlpha, Color.SkyBlue), Color.FromArgb(bvAlpha, Color.SkyBlue), csAngle, cbAScale)
@@ -622,7 +622,7 @@ Partial Public Class ProgressBar
         If Not cbFill Then
             ' The filled width is sWidth times the fraction, capped at sWidth so that a fraction
             ' above 1 cannot draw past the bar. For example, 345 * 0.5 gives 172.5.
-            rf = New RectangleF(sLeft, [sTop], CSng(IIf(((sWidth * bValue) > rf.Width), (rf.Width), (sWidth * bValue)).ToString()), sHeight)
+            rf = New RectangleF(sLeft, [sTop], CSng(IIf(((sWidth * bValue) > rf.Width), (rf.Width), (sWidth * bValue))), sHeight)
         End If
 
 
