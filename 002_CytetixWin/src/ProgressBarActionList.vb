@@ -12,11 +12,11 @@ Friend Class ProgressBarActionList
 
     ' the constructor takes a reference to the
     ' component to which this action list is attached.
-    Public Sub New(ByVal [component] As System.ComponentModel.IComponent)
-        MyBase.New([component])
+    Public Sub New(ByVal component As System.ComponentModel.IComponent)
+        MyBase.New(component)
 
         ' set our reference for invoking actions
-        l_uct = CType([component], ProgressBar)
+        l_uct = CType(component, ProgressBar)
         ' The BorderStyle, DisplayText and Gradient setters call Refresh on this service, so they
         ' rely on the host supplying it.
         designerActionUISvc = CType(GetService(GetType(System.ComponentModel.Design.DesignerActionUIService)), System.ComponentModel.Design.DesignerActionUIService)
@@ -25,11 +25,11 @@ Friend Class ProgressBarActionList
     Private Function GetPropertyByName(ByVal propName As String) As System.ComponentModel.PropertyDescriptor
 
         Dim prop As System.ComponentModel.PropertyDescriptor = _
-            System.ComponentModel.TypeDescriptor.GetProperties(l_uct)([propName])
+            System.ComponentModel.TypeDescriptor.GetProperties(l_uct)(propName)
         If prop Is Nothing Then
             ' The names passed in below must match the control's property names exactly; a
             ' mismatch only surfaces here, when a value is set from the panel.
-            Throw New ArgumentException("Matching mitProgressBar property not found!", [propName])
+            Throw New ArgumentException("Matching mitProgressBar property not found!", propName)
         Else
             Return prop
         End If
@@ -113,7 +113,7 @@ Friend Class ProgressBarActionList
             GetPropertyByName("Gradient").SetValue(l_uct, value)
             ' The colour, angle and whole-bar items depend on the gradient type; rebuilding makes
             ' them appear or disappear.
-            designerActionUISvc.[Refresh](Component)
+            designerActionUISvc.Refresh(Component)
         End Set
     End Property 'GradientAngle Property
     Public Property GradientAngle() As Single
